@@ -88,7 +88,7 @@ Namespace Infragistics.Win.UltraWinTree
                     header.Text &= If(_descending, " ▼", " ▲")
                 End If
                 If ColumnSettings.AutoFitColumns = AutoFitColumns.ResizeAllColumns Then
-                    header.Width = (_view.ClientSize.Width - SystemInformation.VerticalScrollBarWidth) \ columns.Count
+                    header.Width = Math.Max(0, _view.ClientSize.Width - SystemInformation.VerticalScrollBarWidth) \ columns.Count
                 ElseIf column.LayoutInfo.PreferredCellSize.Width > 0 Then
                     header.Width = column.LayoutInfo.PreferredCellSize.Width
                 End If
