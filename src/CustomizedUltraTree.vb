@@ -64,7 +64,8 @@ Public Class CustomizedUltraTree
             End With
         End With
 
-        ' AddNode writes cells through these fields, so they must be set before any row is added.
+        ' AddNode finds its columns by these fields' keys in the root column set the tree holds then,
+        ' since a designer may put a new set in place of this one.
         _IndexColumn = rootColumnSet.Columns.Add("Index")
         With _IndexColumn
             .Text = "Index"
@@ -90,8 +91,8 @@ Public Class CustomizedUltraTree
         ' The index text also serves as the node key.
         Dim n As New UltraTreeNode(index)
         MyBase.Nodes.Add(n)
-        n.SetCellValue(_IndexColumn, index)
-        n.SetCellValue(_ValueColumn, value)
+        n.SetCellValue(ColumnSettings.RootColumnSet.Columns(_IndexColumn.Key), index)
+        n.SetCellValue(ColumnSettings.RootColumnSet.Columns(_ValueColumn.Key), value)
     End Sub
 
 End Class

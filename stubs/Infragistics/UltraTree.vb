@@ -11,7 +11,7 @@ Namespace Infragistics.Win.UltraWinTree
         Private ReadOnly _view As New ListView With {.View = View.Details, .VirtualMode = True, .Dock = DockStyle.Fill}
         Private _rows As New List(Of UltraTreeNode)
         Private _updating As Integer
-        Private _sortKey As String
+        Private _sortColumn As UltraTreeNodeColumn
         Private _descending As Boolean
 
         Public ReadOnly Property ColumnSettings As New UltraTreeColumnSettings
@@ -84,7 +84,7 @@ Namespace Infragistics.Win.UltraWinTree
                 Dim column As UltraTreeNodeColumn = columns(i)
                 Dim header As ColumnHeader = _view.Columns(i)
                 header.Text = column.Text
-                If column.Key = _sortKey AndAlso column.ShowSortIndicators = DefaultableBoolean.True Then
+                If column Is _sortColumn AndAlso column.ShowSortIndicators = DefaultableBoolean.True Then
                     header.Text &= If(_descending, " ▼", " ▲")
                 End If
                 If ColumnSettings.AutoFitColumns = AutoFitColumns.ResizeAllColumns Then
@@ -94,8 +94,8 @@ Namespace Infragistics.Win.UltraWinTree
                 End If
             Next
             _rows = Nodes.ToList()
-            If _sortKey IsNot Nothing Then
-                Dim byText As Func(Of UltraTreeNode, String) = Function(node) node.GetText(_sortKey)
+            If _sortColumn IsNot Nothing Then
+                Dim byText As Func(Of UltraTreeNode, String) = Function(node) node.GetText(_sortColumn)
                 _rows = If(_descending, _rows.OrderByDescending(byText, StringComparer.Ordinal),
                                         _rows.OrderBy(byText, StringComparer.Ordinal)).ToList()
             End If
@@ -105,15 +105,15 @@ Namespace Infragistics.Win.UltraWinTree
 
         Private Sub RetrieveRow(ByVal sender As Object, ByVal e As RetrieveVirtualItemEventArgs)
             Dim node As UltraTreeNode = _rows(e.ItemIndex)
-            e.Item = New ListViewItem(ColumnSettings.RootColumnSet.Columns.Select(Function(column) node.GetText(column.Key)).ToArray())
+            e.Item = New ListViewItem(ColumnSettings.RootColumnSet.Columns.Select(Function(column) node.GetText(column)).ToArray())
         End Sub
 
         ' The first click on a header sorts ascending, the next one on the same header descending.
         Private Sub SortByColumn(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
             Dim column As UltraTreeNodeColumn = ColumnSettings.RootColumnSet.Columns(e.Column)
             If column.AllowSorting <> DefaultableBoolean.True Then Return
-            _descending = column.Key = _sortKey AndAlso Not _descending
-            _sortKey = column.Key
+            _descending = column Is _sortColumn AndAlso Not _descending
+            _sortColumn = column
             Sync()
         End Sub
 

@@ -41,12 +41,17 @@ Namespace Infragistics.Win.UltraWinTree
             Add(column)
             Return column
         End Function
+
+        Default Public Overloads ReadOnly Property Item(ByVal key As String) As UltraTreeNodeColumn
+            Get
+                Return Me.First(Function(column) column.Key = key)
+            End Get
+        End Property
     End Class
 
     Public Class UltraTreeNodeColumn
         Private _text As String
 
-        ' Cells belong to a column by this key, so another column object of the same key reaches them.
         Public Property Key As String
         Public Property DataType As Type
         Public Property AllowSorting As DefaultableBoolean
@@ -69,7 +74,7 @@ Namespace Infragistics.Win.UltraWinTree
     End Class
 
     Public Class UltraTreeNode
-        Private ReadOnly _cells As New Dictionary(Of String, Object)
+        Private ReadOnly _cells As New Dictionary(Of UltraTreeNodeColumn, Object)
         Friend Tree As UltraTree
 
         ' The program never looks a node up by its key, so the stand-in keeps none.
@@ -77,13 +82,13 @@ Namespace Infragistics.Win.UltraWinTree
         End Sub
 
         Public Sub SetCellValue(ByVal column As UltraTreeNodeColumn, ByVal value As Object)
-            _cells(column.Key) = value
+            _cells(column) = value
             If Tree IsNot Nothing Then Tree.Sync()
         End Sub
 
-        Friend Function GetText(ByVal key As String) As String
+        Friend Function GetText(ByVal column As UltraTreeNodeColumn) As String
             Dim value As Object = Nothing
-            Return If(_cells.TryGetValue(key, value) AndAlso value IsNot Nothing, value.ToString(), "")
+            Return If(_cells.TryGetValue(column, value) AndAlso value IsNot Nothing, value.ToString(), "")
         End Function
     End Class
 
