@@ -83,7 +83,7 @@ Public Class Form1
         ' Zero padding to three digits makes the names sort in numeric order as text: 7 becomes
         ' "007" and comes before "010".
         For d As Integer = 0 To 99
-            Dim oNode As Infragistics.Win.UltraWinTree.UltraTreeNode = ut.Nodes.Add((d).ToString)
+            Dim oNode As Infragistics.Win.UltraWinTree.UltraTreeNode = ut.Nodes.Add(d.ToString)
             oNode.SetCellValue(nameColumn, System.String.Format("{0:D3}", d))
             ' The column type is String, so sorting by Value compares text; NextDouble gives
             ' values from 0 up to, but not including, 1.
